@@ -61,7 +61,6 @@ Public Class Form1
 
         Dim icon As New Bitmap(32, 32)
         Using g As Graphics = Graphics.FromImage(icon)
-            g.Clear(Color.Transparent)
             g.FillEllipse(Brushes.OrangeRed, 2, 2, 28, 28)
         End Using
         button1.Location = New Point(380, 140)
