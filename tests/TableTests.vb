@@ -67,6 +67,15 @@ Public Class TableTests
             AssertSeparators(t, 3)
             t.filltable(Rows(3), False, 0)
             Assert.Equal(Color.White.ToArgb(), Pixel(t, 50, 56))
+
+            ' Ten columns and an empty cell draw like any other rows.
+            Dim wide = Rows(2)
+            For c = 2 To 9
+                wide.Tables(0).Columns.Add("c" & c)
+            Next
+            wide.Tables(0).Rows(1)(0) = DBNull.Value
+            t.filltable(wide, True, 0)
+            AssertSeparators(t, 2)
         End Using
     End Sub
 
@@ -76,6 +85,8 @@ Public Class TableTests
         Using f = Show(t)
             t.filltable(New String(,) {{"a", "b"}, {"c", "d"}}, 2, 2, 1)
             AssertSeparators(t, 2)
+            t.filltable(New String(2, 9) {}, 3, 10, 1)
+            AssertSeparators(t, 3)
         End Using
     End Sub
 

@@ -566,8 +566,8 @@ Public Class table
     End Sub
     ''' <summary>
     ''' r must hold at least nr by nc cells, and rw limits nr to 101 and nc to 16; larger values
-    ''' throw IndexOutOfRangeException. Paint also indexes tst, which has nine slots, so nc above 9
-    ''' throws there. Column 8 is never drawn because tst(8) stays False.
+    ''' throw IndexOutOfRangeException. Paint reads no further than the nine slots of tst, and column
+    ''' 8 is never drawn because tst(8) stays False.
     ''' </summary>
     Public Sub filltable(ByVal r(,) As String, ByVal nr As Integer, ByVal nc As Integer, ByVal op As Integer)
         optn = op
@@ -595,6 +595,8 @@ Public Class table
         Dim blackPen As New Pen(Color.Black, 2)
 
         g.DrawRectangle(blackPen, 0, 0, Me.Width, 40)
+        g.Dispose()
+        blackPen.Dispose()
     End Sub
 
     ''' <summary>
@@ -682,6 +684,7 @@ Public Class table
         ' TextBox1 is hidden and only its 8.5-point font is used, for the row text. Titles use the
         ' control's 14-point font.
         Dim Font1 As Font = TextBox1.Font
+        solid1.Dispose()
         solid1 = New SolidBrush(_markingcolor)
         Dim nrow As Integer
 
@@ -745,12 +748,11 @@ Public Class table
                     ' drawn 4 pixels below the row top and the separator at its bottom. Rows
                     ' beyond the control height are still drawn and are clipped.
                     g.DrawLine(pen1, 0, 40 + 16 + 16 * irow, Me.Width - Button1.Width, 40 + 16 + 16 * irow)
-                    For icc = 0 To rset.Tables(0).Columns.Count - 1
+                    For icc = 0 To Math.Min(rset.Tables(0).Columns.Count, tst.Length) - 1
                         If tst(icc) = True Then
-                            ' Under Option Strict Off each cell is converted from Object to
-                            ' String, so a DBNull cell throws InvalidCastException. A table with
-                            ' more than nine columns throws on tst, as in the array branch.
-                            g.DrawString(rset.Tables(0).Rows(irow + _rownumber).Item(icc), Font1, scol, 3 + titl(icc), 44 + 16 * irow)
+                            ' Each cell is joined to "" to make its text, so a DBNull cell draws
+                            ' as empty text.
+                            g.DrawString("" & rset.Tables(0).Rows(irow + _rownumber).Item(icc), Font1, scol, 3 + titl(icc), 44 + 16 * irow)
                         End If
                     Next
 
@@ -759,7 +761,7 @@ Public Class table
 
                 For irow = 0 To nrows - 1 - _rownumber
                     g.DrawLine(pen1, 0, 40 + 16 + 16 * irow, Me.Width - Button1.Width, 40 + 16 + 16 * irow)
-                    For icc = 0 To ncols - 1
+                    For icc = 0 To Math.Min(ncols, tst.Length) - 1
                         If tst(icc) = True Then
                             g.DrawString(rw(irow + _rownumber, icc), Font1, scol, 3 + titl(icc), 44 + 16 * irow)
                         End If
@@ -767,7 +769,14 @@ Public Class table
 
                 Next
             End If
+            scol.Dispose()
         End If
+        g.Dispose()
+        blackPen.Dispose()
+        pen1.Dispose()
+        solid.Dispose()
+        solid1.Dispose()
+        solid2.Dispose()
     End Sub
     Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
