@@ -35,7 +35,7 @@ Public Class OptionscontainerTests
         End Using
         o = NewContainer(False, True, False, False)
         Using f = Show(o)
-            Assert.Equal(0, o.height1)
+            Assert.Equal(25, o.height1)
         End Using
     End Sub
 
@@ -50,6 +50,13 @@ Public Class OptionscontainerTests
             o.diminish = True
             Assert.Equal(25, o.Height)
             o.diminish = False
+            Assert.Equal(100, o.Height)
+        End Using
+        o = NewContainer(True, True, True, False)
+        o.diminish = True
+        Using f = Show(o)
+            Assert.Equal(25, o.Height)
+            Raise(Label(o, 1), "OnClick", EventArgs.Empty)
             Assert.Equal(100, o.Height)
         End Using
     End Sub

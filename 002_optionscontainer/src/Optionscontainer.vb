@@ -26,7 +26,7 @@ Public Class Optionscontainer
     Private _caption As String
     Private _color1 As Color
     Private _color2 As Color
-    Private _height As Integer
+    Private _height As Integer = 25
     Private _selectionclr As Color
     Private _foreclr1 As Color
     Private _headercolor As Color
@@ -60,8 +60,8 @@ Public Class Optionscontainer
         End Set
     End Property
     ''' <summary>
-    ''' Expanded height computed at Load. It is 0 before Load runs, or when the flags matched no
-    ''' layout.
+    ''' Expanded height computed at Load. It is the 25 px header alone before Load runs, or when
+    ''' the flags matched no layout.
     ''' </summary>
     Public ReadOnly Property height1() As Integer
         Get
@@ -222,8 +222,8 @@ Public Class Optionscontainer
             If Value = True Then
                 Me.Height = 25
             Else
-                ' _height is assigned only in the Load handler. Expanding before Load, or after a
-                ' flag mix that matched no branch there, sets Height to 0.
+                ' _height is computed in the Load handler. Expanding before Load, or after a flag
+                ' mix that matched no branch there, leaves only the 25 px header.
                 Me.Height = _height
             End If
 
@@ -261,7 +261,8 @@ Public Class Optionscontainer
     Private Sub UserControl1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Each row is 25 px high, so the expanded height is the 25 px header plus 25 px for each
         ' entry: three entries give 25 + 3 * 25 = 100. Only flags set in order from iscaption1
-        ' match a branch here. Any other mix, including none set, leaves _height at 0.
+        ' match a branch here. Any other mix, including none set, leaves _height at 25. A control
+        ' collapsed before Load stays collapsed.
         If _iscaption1 = True And _iscaption2 = True And _iscaption3 = True And _iscaption4 = True Then
             _height = 125
             Me.Height = 125
@@ -281,6 +282,9 @@ Public Class Optionscontainer
             _height = 50
             Me.Height = 50
 
+        End If
+        If _diminish = True Then
+            Me.Height = 25
         End If
     End Sub
 
