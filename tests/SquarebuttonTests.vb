@@ -62,6 +62,9 @@ Public Class SquarebuttonTests
             Assert.Equal(Color.Blue.ToArgb(), Pixel(b, 55, 41))
             Assert.Equal(Color.White.ToArgb(), Pixel(b, 23, 10))
             Assert.Equal(Color.White.ToArgb(), Pixel(b, 24, 9))
+            b.imge = Nothing
+            b.Refresh()
+            Assert.Equal(Color.White.ToArgb(), Pixel(b, 24, 10))
         End Using
     End Sub
 

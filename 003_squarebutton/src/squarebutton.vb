@@ -44,6 +44,9 @@ Partial Public Class squarebutton
         End Get
         Set(ByVal Value As Image)
             _image = Value
+            If _image Is Nothing Then
+                Exit Property
+            End If
             ' This draws straight onto the control surface whatever drawimage is set to. It lasts
             ' only until the next repaint, and Paint draws the image only when drawimage is True.
             Dim graph As Graphics = CreateGraphics()
@@ -61,6 +64,7 @@ Partial Public Class squarebutton
             ' the next Paint redraws it.
             graph.Clear(_backcolor)
             graph.DrawImage(_image, centericon)
+            graph.Dispose()
         End Set
     End Property
     ''' <summary>
@@ -122,6 +126,9 @@ Partial Public Class squarebutton
         graph.DrawLine(blackconstruction, topleft, bottomleft)
         graph.DrawLine(whiteconstruction, topright, bottomright)
         graph.DrawLine(whiteconstruction, bottomleft, bottomright)
+        graph.Dispose()
+        whiteconstruction.Dispose()
+        blackconstruction.Dispose()
     End Function
 
     Private Function upmouse()
@@ -137,6 +144,9 @@ Partial Public Class squarebutton
         graph.DrawLine(whiteconstruction, topleft, bottomleft)
         graph.DrawLine(blackconstruction, topright, bottomright)
         graph.DrawLine(blackconstruction, bottomleft, bottomright)
+        graph.Dispose()
+        whiteconstruction.Dispose()
+        blackconstruction.Dispose()
     End Function
 
 #End Region
@@ -156,6 +166,9 @@ Partial Public Class squarebutton
         graph.DrawLine(whiteconstruction, topleft, bottomleft)
         graph.DrawLine(blackconstruction, topright, bottomright)
         graph.DrawLine(blackconstruction, bottomleft, bottomright)
+        graph.Dispose()
+        whiteconstruction.Dispose()
+        blackconstruction.Dispose()
 
     End Sub
 
@@ -196,6 +209,9 @@ Partial Public Class squarebutton
         graph.DrawLine(whiteconstruction, topleft, bottomleft)
         graph.DrawLine(blackconstruction, topright, bottomright)
         graph.DrawLine(blackconstruction, bottomleft, bottomright)
+        graph.Dispose()
+        whiteconstruction.Dispose()
+        blackconstruction.Dispose()
     End Sub
 
     ''' <summary>
@@ -217,6 +233,9 @@ Partial Public Class squarebutton
         graph.DrawLine(whiteconstruction, topleft, bottomleft)
         graph.DrawLine(blackconstruction, topright, bottomright)
         graph.DrawLine(blackconstruction, bottomleft, bottomright)
+        graph.Dispose()
+        whiteconstruction.Dispose()
+        blackconstruction.Dispose()
     End Sub
 
     Private Sub squarebutton_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Validated
@@ -242,6 +261,9 @@ Partial Public Class squarebutton
         graph.DrawLine(whiteconstruction, topleft, bottomleft)
         graph.DrawLine(blackconstruction, topright, bottomright)
         graph.DrawLine(blackconstruction, bottomleft, bottomright)
+        graph.Dispose()
+        whiteconstruction.Dispose()
+        blackconstruction.Dispose()
     End Sub
 
     Private Sub squarebutton_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseLeave
@@ -259,6 +281,9 @@ Partial Public Class squarebutton
         graph.DrawLine(whiteconstruction, topleft, bottomleft)
         graph.DrawLine(blackconstruction, topright, bottomright)
         graph.DrawLine(blackconstruction, bottomleft, bottomright)
+        graph.Dispose()
+        whiteconstruction.Dispose()
+        blackconstruction.Dispose()
     End Sub
 
     ''' <summary>
@@ -294,6 +319,9 @@ Partial Public Class squarebutton
         graph.DrawLine(whiteconstruction, topleft, bottomleft)
         graph.DrawLine(blackconstruction, topright, bottomright)
         graph.DrawLine(blackconstruction, bottomleft, bottomright)
+        graph.Dispose()
+        whiteconstruction.Dispose()
+        blackconstruction.Dispose()
         Dim imgwried As Graphics = CreateGraphics()
         ' The image is drawn only when one is set and drawimage is True. The offsets match those
         ' in the imge setter.
@@ -309,6 +337,7 @@ Partial Public Class squarebutton
                 imgwried.DrawImage(_image, centericon)
             End If
         End If
+        imgwried.Dispose()
     End Sub
 
     ''' <summary>
