@@ -98,10 +98,10 @@ Partial Public Class squarebutton
     ''' returned Graphics.
     ''' </summary>
     Public Function getgraphicsobject() As Graphics
-        Dim imge As Bitmap
-        imge = New Bitmap(Me.Width, Me.Height)
-        Me.BackgroundImage = imge
-        Dim g As Graphics = Graphics.FromImage(imge)
+        Dim background As Bitmap
+        background = New Bitmap(Me.Width, Me.Height)
+        Me.BackgroundImage = background
+        Dim g As Graphics = Graphics.FromImage(background)
         Return g
     End Function
     Dim _image As Image
@@ -118,17 +118,17 @@ Partial Public Class squarebutton
         Dim topright = New Point(Me.Width, 0)
         Dim bottomleft = New Point(0, Me.Height)
         Dim bottomright = New Point(Me.Width, Me.Height)
-        Dim whiteconstruction As New Pen(Color.White, 2)
-        Dim blackconstruction As New Pen(Color.Black, 2)
+        Dim whitepen As New Pen(Color.White, 2)
+        Dim blackpen As New Pen(Color.Black, 2)
         Dim graph As Graphics
         graph = CreateGraphics()
-        graph.DrawLine(blackconstruction, topleft, topright)
-        graph.DrawLine(blackconstruction, topleft, bottomleft)
-        graph.DrawLine(whiteconstruction, topright, bottomright)
-        graph.DrawLine(whiteconstruction, bottomleft, bottomright)
+        graph.DrawLine(blackpen, topleft, topright)
+        graph.DrawLine(blackpen, topleft, bottomleft)
+        graph.DrawLine(whitepen, topright, bottomright)
+        graph.DrawLine(whitepen, bottomleft, bottomright)
         graph.Dispose()
-        whiteconstruction.Dispose()
-        blackconstruction.Dispose()
+        whitepen.Dispose()
+        blackpen.Dispose()
     End Function
 
     Private Function upmouse()
@@ -136,39 +136,39 @@ Partial Public Class squarebutton
         Dim topright = New Point(Me.Width, 0)
         Dim bottomleft = New Point(0, Me.Height)
         Dim bottomright = New Point(Me.Width, Me.Height)
-        Dim whiteconstruction As New Pen(Color.White, 2)
-        Dim blackconstruction As New Pen(Color.Black, 2)
+        Dim whitepen As New Pen(Color.White, 2)
+        Dim blackpen As New Pen(Color.Black, 2)
         Dim graph As Graphics
         graph = CreateGraphics()
-        graph.DrawLine(whiteconstruction, topleft, topright)
-        graph.DrawLine(whiteconstruction, topleft, bottomleft)
-        graph.DrawLine(blackconstruction, topright, bottomright)
-        graph.DrawLine(blackconstruction, bottomleft, bottomright)
+        graph.DrawLine(whitepen, topleft, topright)
+        graph.DrawLine(whitepen, topleft, bottomleft)
+        graph.DrawLine(blackpen, topright, bottomright)
+        graph.DrawLine(blackpen, bottomleft, bottomright)
         graph.Dispose()
-        whiteconstruction.Dispose()
-        blackconstruction.Dispose()
+        whitepen.Dispose()
+        blackpen.Dispose()
     End Function
 
 #End Region
 
 
 
-    Private Sub UserControl1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub squarebutton_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim topleft = New Point(0, 0)
         Dim topright = New Point(Me.Width, 0)
         Dim bottomleft = New Point(0, Me.Height)
         Dim bottomright = New Point(Me.Width, Me.Height)
-        Dim whiteconstruction As New Pen(Color.White, 2)
-        Dim blackconstruction As New Pen(Color.Black, 2)
+        Dim whitepen As New Pen(Color.White, 2)
+        Dim blackpen As New Pen(Color.Black, 2)
         Dim graph As Graphics
         graph = CreateGraphics()
-        graph.DrawLine(whiteconstruction, topleft, topright)
-        graph.DrawLine(whiteconstruction, topleft, bottomleft)
-        graph.DrawLine(blackconstruction, topright, bottomright)
-        graph.DrawLine(blackconstruction, bottomleft, bottomright)
+        graph.DrawLine(whitepen, topleft, topright)
+        graph.DrawLine(whitepen, topleft, bottomleft)
+        graph.DrawLine(blackpen, topright, bottomright)
+        graph.DrawLine(blackpen, bottomleft, bottomright)
         graph.Dispose()
-        whiteconstruction.Dispose()
-        blackconstruction.Dispose()
+        whitepen.Dispose()
+        blackpen.Dispose()
 
     End Sub
 
@@ -199,19 +199,19 @@ Partial Public Class squarebutton
         Dim topright = New Point(Me.Width, 0)
         Dim bottomleft = New Point(0, Me.Height)
         Dim bottomright = New Point(Me.Width, Me.Height)
-        Dim whiteconstruction As New Pen(Color.White, 2)
-        Dim blackconstruction As New Pen(Color.Black, 2)
+        Dim whitepen As New Pen(Color.White, 2)
+        Dim blackpen As New Pen(Color.Black, 2)
         Dim graph As Graphics
         graph = CreateGraphics()
         Me.BackColor = _backcolor2
         Label1.BackColor = _backcolor2
-        graph.DrawLine(whiteconstruction, topleft, topright)
-        graph.DrawLine(whiteconstruction, topleft, bottomleft)
-        graph.DrawLine(blackconstruction, topright, bottomright)
-        graph.DrawLine(blackconstruction, bottomleft, bottomright)
+        graph.DrawLine(whitepen, topleft, topright)
+        graph.DrawLine(whitepen, topleft, bottomleft)
+        graph.DrawLine(blackpen, topright, bottomright)
+        graph.DrawLine(blackpen, bottomleft, bottomright)
         graph.Dispose()
-        whiteconstruction.Dispose()
-        blackconstruction.Dispose()
+        whitepen.Dispose()
+        blackpen.Dispose()
     End Sub
 
     ''' <summary>
@@ -223,19 +223,19 @@ Partial Public Class squarebutton
         Dim topright = New Point(Me.Width, 0)
         Dim bottomleft = New Point(0, Me.Height)
         Dim bottomright = New Point(Me.Width, Me.Height)
-        Dim whiteconstruction As New Pen(Color.White, 2)
-        Dim blackconstruction As New Pen(Color.Black, 2)
+        Dim whitepen As New Pen(Color.White, 2)
+        Dim blackpen As New Pen(Color.Black, 2)
         Dim graph As Graphics
         graph = CreateGraphics()
         Me.BackColor = _backcolor
         Label1.BackColor = _backcolor
-        graph.DrawLine(whiteconstruction, topleft, topright)
-        graph.DrawLine(whiteconstruction, topleft, bottomleft)
-        graph.DrawLine(blackconstruction, topright, bottomright)
-        graph.DrawLine(blackconstruction, bottomleft, bottomright)
+        graph.DrawLine(whitepen, topleft, topright)
+        graph.DrawLine(whitepen, topleft, bottomleft)
+        graph.DrawLine(blackpen, topright, bottomright)
+        graph.DrawLine(blackpen, bottomleft, bottomright)
         graph.Dispose()
-        whiteconstruction.Dispose()
-        blackconstruction.Dispose()
+        whitepen.Dispose()
+        blackpen.Dispose()
     End Sub
 
     Private Sub squarebutton_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Validated
@@ -251,19 +251,19 @@ Partial Public Class squarebutton
         Dim topright = New Point(Me.Width, 0)
         Dim bottomleft = New Point(0, Me.Height)
         Dim bottomright = New Point(Me.Width, Me.Height)
-        Dim whiteconstruction As New Pen(Color.White, 2)
-        Dim blackconstruction As New Pen(Color.Black, 2)
+        Dim whitepen As New Pen(Color.White, 2)
+        Dim blackpen As New Pen(Color.Black, 2)
         Dim graph As Graphics
         graph = CreateGraphics()
         Me.BackColor = _backcolor2
         Label1.BackColor = _backcolor2
-        graph.DrawLine(whiteconstruction, topleft, topright)
-        graph.DrawLine(whiteconstruction, topleft, bottomleft)
-        graph.DrawLine(blackconstruction, topright, bottomright)
-        graph.DrawLine(blackconstruction, bottomleft, bottomright)
+        graph.DrawLine(whitepen, topleft, topright)
+        graph.DrawLine(whitepen, topleft, bottomleft)
+        graph.DrawLine(blackpen, topright, bottomright)
+        graph.DrawLine(blackpen, bottomleft, bottomright)
         graph.Dispose()
-        whiteconstruction.Dispose()
-        blackconstruction.Dispose()
+        whitepen.Dispose()
+        blackpen.Dispose()
     End Sub
 
     Private Sub squarebutton_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseLeave
@@ -271,19 +271,19 @@ Partial Public Class squarebutton
         Dim topright = New Point(Me.Width, 0)
         Dim bottomleft = New Point(0, Me.Height)
         Dim bottomright = New Point(Me.Width, Me.Height)
-        Dim whiteconstruction As New Pen(Color.White, 2)
-        Dim blackconstruction As New Pen(Color.Black, 2)
+        Dim whitepen As New Pen(Color.White, 2)
+        Dim blackpen As New Pen(Color.Black, 2)
         Dim graph As Graphics
         graph = CreateGraphics()
         Me.BackColor = _backcolor
         Label1.BackColor = _backcolor
-        graph.DrawLine(whiteconstruction, topleft, topright)
-        graph.DrawLine(whiteconstruction, topleft, bottomleft)
-        graph.DrawLine(blackconstruction, topright, bottomright)
-        graph.DrawLine(blackconstruction, bottomleft, bottomright)
+        graph.DrawLine(whitepen, topleft, topright)
+        graph.DrawLine(whitepen, topleft, bottomleft)
+        graph.DrawLine(blackpen, topright, bottomright)
+        graph.DrawLine(blackpen, bottomleft, bottomright)
         graph.Dispose()
-        whiteconstruction.Dispose()
-        blackconstruction.Dispose()
+        whitepen.Dispose()
+        blackpen.Dispose()
     End Sub
 
     ''' <summary>
@@ -311,18 +311,18 @@ Partial Public Class squarebutton
         Dim topright = New Point(Me.Width, 0)
         Dim bottomleft = New Point(0, Me.Height)
         Dim bottomright = New Point(Me.Width, Me.Height)
-        Dim whiteconstruction As New Pen(Color.White, 2)
-        Dim blackconstruction As New Pen(Color.Black, 2)
+        Dim whitepen As New Pen(Color.White, 2)
+        Dim blackpen As New Pen(Color.Black, 2)
         Dim graph As Graphics
         graph = CreateGraphics()
-        graph.DrawLine(whiteconstruction, topleft, topright)
-        graph.DrawLine(whiteconstruction, topleft, bottomleft)
-        graph.DrawLine(blackconstruction, topright, bottomright)
-        graph.DrawLine(blackconstruction, bottomleft, bottomright)
+        graph.DrawLine(whitepen, topleft, topright)
+        graph.DrawLine(whitepen, topleft, bottomleft)
+        graph.DrawLine(blackpen, topright, bottomright)
+        graph.DrawLine(blackpen, bottomleft, bottomright)
         graph.Dispose()
-        whiteconstruction.Dispose()
-        blackconstruction.Dispose()
-        Dim imgwried As Graphics = CreateGraphics()
+        whitepen.Dispose()
+        blackpen.Dispose()
+        Dim imagegraph As Graphics = CreateGraphics()
         ' The image is drawn only when one is set and drawimage is True. The offsets match those
         ' in the imge setter.
         If Not _image Is Nothing Then
@@ -334,10 +334,10 @@ Partial Public Class squarebutton
             centericon = New Point(coorex, coorey)
 
             If _drawimage = True Then
-                imgwried.DrawImage(_image, centericon)
+                imagegraph.DrawImage(_image, centericon)
             End If
         End If
-        imgwried.Dispose()
+        imagegraph.Dispose()
     End Sub
 
     ''' <summary>
