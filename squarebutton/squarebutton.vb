@@ -55,9 +55,9 @@ Partial Public Class squarebutton
             ' Example with the designer size 80x72 and a 32x32 image: y = 36 - 16 - 10 = 10 and x
             ' = 40 - 16 = 24. The -10 lifts the image clear of the caption, which sits at y 48.
             ' Half values round to even, so 23.5 becomes 24.
-            coorey = (System.Math.Round(CDbl(Me.Height / 2 - imge.Height / 2))) - 10
+            coorey = System.Math.Round(Me.Height / 2 - imge.Height / 2) - 10
             Dim coorex As Integer
-            coorex = (System.Math.Round(CDbl(Me.Width / 2 - imge.Width / 2)))
+            coorex = System.Math.Round(Me.Width / 2 - imge.Width / 2)
             centericon = New Point(coorex, coorey)
             Label1.BackColor = _backcolor
             ' Clearing with the normal colour wipes any earlier image, and the border too, until
@@ -101,8 +101,7 @@ Partial Public Class squarebutton
         Dim background As Bitmap
         background = New Bitmap(Me.Width, Me.Height)
         Me.BackgroundImage = background
-        Dim g As Graphics = Graphics.FromImage(background)
-        Return g
+        Return Graphics.FromImage(background)
     End Function
     Dim _image As Image
 #End Region
@@ -113,7 +112,7 @@ Partial Public Class squarebutton
     ''' the reverse for the raised look. Lines on the right and bottom edges lie at Width and
     ''' Height, so only part of each 2-pixel pen falls inside the control.
     ''' </summary>
-    Private Function pressmouse()
+    Private Sub pressmouse()
         Dim topleft = New Point(0, 0)
         Dim topright = New Point(Me.Width, 0)
         Dim bottomleft = New Point(0, Me.Height)
@@ -129,9 +128,9 @@ Partial Public Class squarebutton
         graph.Dispose()
         whitepen.Dispose()
         blackpen.Dispose()
-    End Function
+    End Sub
 
-    Private Function upmouse()
+    Private Sub upmouse()
         Dim topleft = New Point(0, 0)
         Dim topright = New Point(Me.Width, 0)
         Dim bottomleft = New Point(0, Me.Height)
@@ -147,7 +146,7 @@ Partial Public Class squarebutton
         graph.Dispose()
         whitepen.Dispose()
         blackpen.Dispose()
-    End Function
+    End Sub
 
 #End Region
 
@@ -328,9 +327,9 @@ Partial Public Class squarebutton
         If Not _image Is Nothing Then
             Dim centericon As Point
             Dim coorey As Integer
-            coorey = (System.Math.Round(CDbl(Me.Height / 2 - imge.Height / 2))) - 10
+            coorey = System.Math.Round(Me.Height / 2 - imge.Height / 2) - 10
             Dim coorex As Integer
-            coorex = (System.Math.Round(CDbl(Me.Width / 2 - imge.Width / 2)))
+            coorex = System.Math.Round(Me.Width / 2 - imge.Width / 2)
             centericon = New Point(coorex, coorey)
 
             If _drawimage = True Then
