@@ -555,11 +555,11 @@ Public Class table
 
     ''' <summary>
     ''' op 0 draws from rst.Tables(0), and any other value draws from rw. Scrolling acts only for op
-    ''' 0 or 1. With b36 False the data area stays empty and the buttons do nothing.
+    ''' 0 or 1. With show False the data area stays empty and the buttons do nothing.
     ''' </summary>
-    Public Sub filltable(ByVal rst As DataSet, ByVal b36 As Boolean, ByVal op As Integer)
+    Public Sub filltable(ByVal rst As DataSet, ByVal show As Boolean, ByVal op As Integer)
         rset = rst
-        tablestart = b36
+        tablestart = show
         optn = op
         table_Paint(snder, e1)
 
@@ -589,7 +589,7 @@ Public Class table
 
 
 
-    Private Sub UserControl1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub table_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim g As Graphics = Me.CreateGraphics()
         Dim blackPen As New Pen(Color.Black, 2)
@@ -605,7 +605,7 @@ Public Class table
     ''' unassigned snder and e1.
     ''' </summary>
     Private Sub table_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
-        Dim icol, irow, ypos As Integer
+        Dim rowtop, irow, ypos As Integer
         Dim solid, solid1, solid2 As SolidBrush
         Dim g As Graphics = Me.CreateGraphics()
 
@@ -676,10 +676,10 @@ Public Class table
         End If
 
         ' Finds the top of the 16-pixel row band under the last pointer position. For y = 75, (75
-        ' - 40) Mod 16 = 3 and icol = 32, so the band starts at 72. VB Mod keeps the sign of the
-        ' dividend, so any y from 25 to 40 also gives icol = 0.
+        ' - 40) Mod 16 = 3 and rowtop = 32, so the band starts at 72. VB Mod keeps the sign of the
+        ' dividend, so any y from 25 to 40 also gives rowtop = 0.
         irow = (y - 40) Mod 16
-        icol = y - 40 - irow
+        rowtop = y - 40 - irow
 
         ' TextBox1 is hidden and only its 8.5-point font is used, for the row text. Titles use the
         ' control's 14-point font.
@@ -696,11 +696,11 @@ Public Class table
             End If
 
 
-            ' _numrows is the hovered row counted from the top visible row, so icol 32 gives 2. A
+            ' _numrows is the hovered row counted from the top visible row, so rowtop 32 gives 2. A
             ' pointer at y of 24 or less gives -1.
-            If icol > 0 Then
-                _numrows = icol / 16
-            ElseIf icol = 0 Then
+            If rowtop > 0 Then
+                _numrows = rowtop / 16
+            ElseIf rowtop = 0 Then
                 _numrows = 0
             Else
                 _numrows = -1
@@ -709,8 +709,8 @@ Public Class table
             ' Highlights only when a data row exists at that band, that is, when the hovered index
             ' plus the scroll offset is below the row count.
             If y > 40 And nrow > _numrows + _rownumber Then
-                g.FillRectangle(solid1, 0, icol + 40, Me.Width - Button1.Width, 16)
-                g.DrawRectangle(pen1, 0, icol + 40, Me.Width - Button1.Width, 16)
+                g.FillRectangle(solid1, 0, rowtop + 40, Me.Width - Button1.Width, 16)
+                g.DrawRectangle(pen1, 0, rowtop + 40, Me.Width - Button1.Width, 16)
             End If
         End If
 
