@@ -605,7 +605,7 @@ Public Class table
     ''' unassigned snder and e1.
     ''' </summary>
     Private Sub table_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
-        Dim rowtop, irow, ypos As Integer
+        Dim rowtop, irow As Integer
         Dim solid, solid1, solid2 As SolidBrush
         Dim g As Graphics = Me.CreateGraphics()
 
@@ -624,13 +624,10 @@ Public Class table
         Button1.Height = (Me.Height - 40) / 2
         Button2.Height = (Me.Height - 40) / 2
         Button1.Location = New Point(Me.Width - Button1.Width, (Me.Height - 40) / 2 + 40)
-        Button1.Height = (Me.Height - 40) / 2
-        Button2.Height = (Me.Height - 40) / 2
 
         g.DrawLine(blackPen, Me.Width - Button1.Width, 0, Me.Width - Button1.Width, 40)
         g.DrawLine(blackPen, 0, Me.Height, Me.Width - Button1.Width, Me.Height)
         Dim pen1 As New Pen(_linescolor, 1)
-        Dim Font As Font = Me.Font
         solid = New SolidBrush(_titleforecolor)
 
         If _istitle0 Then
@@ -718,7 +715,7 @@ Public Class table
             Dim scol As New SolidBrush(_tabletxtcolor)
             Dim titl(8) As Integer
             Dim tst(8) As Boolean
-            Dim icc, i, irw As Integer
+            Dim icc As Integer
 
             ' These are the left edges of the columns: widths 100, 80 and 60 give titl(1) = 100,
             ' titl(2) = 180 and titl(3) = 240. Text sits 3 pixels inside each edge.
