@@ -233,7 +233,7 @@ Public Class Optionscontainer
 
     Private Sub generate_lines()
         Dim grphc As Drawing.Graphics
-        Dim pinx As New Pen(Drawing.Color.Gray, 2)
+        Dim graypen As New Pen(Drawing.Color.Gray, 2)
         Dim pt1 As New Point(0, 0)
         Dim pt2 As Object = New Point(Me.Width, 0)
         Dim pt3 As Object = New Point(0, Me.Height)
@@ -244,11 +244,11 @@ Public Class Optionscontainer
         Dim pt6 As New Point(Me.Width, 25)
 
         grphc = Me.CreateGraphics
-        grphc.DrawLine(pinx, pt1, pt2)
-        grphc.DrawLine(pinx, pt1, pt3)
-        grphc.DrawLine(pinx, pt2, pt4)
-        grphc.DrawLine(pinx, pt3, pt4)
-        grphc.DrawLine(pinx, pt5, pt6)
+        grphc.DrawLine(graypen, pt1, pt2)
+        grphc.DrawLine(graypen, pt1, pt3)
+        grphc.DrawLine(graypen, pt2, pt4)
+        grphc.DrawLine(graypen, pt3, pt4)
+        grphc.DrawLine(graypen, pt5, pt6)
     End Sub
     Sub New()
         MyBase.New()
@@ -258,7 +258,7 @@ Public Class Optionscontainer
 
     End Sub
 
-    Private Sub UserControl1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Optionscontainer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Each row is 25 px high, so the expanded height is the 25 px header plus 25 px for each
         ' entry: three entries give 25 + 3 * 25 = 100. Only flags set in order from iscaption1
         ' match a branch here. Any other mix, including none set, leaves _height at 25. A control
@@ -288,15 +288,15 @@ Public Class Optionscontainer
         End If
     End Sub
 
-    Private Sub UserControl1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+    Private Sub Optionscontainer_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
 
     End Sub
 
-    Private Sub UserControl1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Click
+    Private Sub Optionscontainer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Click
 
     End Sub
 
-    Private Sub UserControl1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
+    Private Sub Optionscontainer_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
 
     End Sub
 
@@ -304,7 +304,7 @@ Public Class Optionscontainer
     ''' Leaving the control puts the labels back to color1 and foreclr1. The header is always reset;
     ''' entries are reset only when their flag is set.
     ''' </summary>
-    Private Sub UserControl1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseLeave
+    Private Sub Optionscontainer_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseLeave
         Label1.BackColor = _color1
         Label1.ForeColor = Me.foreclr1
 
