@@ -235,11 +235,11 @@ Public Class Optionscontainer
         Dim grphc As Drawing.Graphics
         Dim graypen As New Pen(Drawing.Color.Gray, 2)
         Dim pt1 As New Point(0, 0)
-        Dim pt2 As Object = New Point(Me.Width, 0)
-        Dim pt3 As Object = New Point(0, Me.Height)
-        Dim pt4 As Object = New Point(Me.Width, Me.Height)
+        Dim pt2 As New Point(Me.Width, 0)
+        Dim pt3 As New Point(0, Me.Height)
+        Dim pt4 As New Point(Me.Width, Me.Height)
 
-        Dim pt5 As Object = New Point(0, 25)
+        Dim pt5 As New Point(0, 25)
 
         Dim pt6 As New Point(Me.Width, 25)
 
