@@ -337,16 +337,12 @@ Public Class Optionscontainer
     ''' run.
     ''' </summary>
     Private Sub Label1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label1.Click
-        Dim mouseevnt As New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 1)
-        If mouseevnt.Y < 25 Then
-
-            If _diminish = True Then
-                _diminish = False
-                Me.Height = _height
-            Else
-                _diminish = True
-                Me.Height = 25
-            End If
+        If _diminish = True Then
+            _diminish = False
+            Me.Height = _height
+        Else
+            _diminish = True
+            Me.Height = 25
         End If
 
     End Sub
